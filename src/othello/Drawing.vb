@@ -1,0 +1,47 @@
+Namespace othello
+Public Class Drawing
+    ''' <summary>
+    ''' Every element starts as Nothing, so all 64 cells must be assigned before Cell_Count or the
+    ''' paint code reads Cell_type.
+    ''' </summary>
+    Private Cell(7, 7) As Cell
+    ''' <summary>
+    ''' The paint code draws from Pcell, not Cell.
+    ''' </summary>
+    Private Pcell(7, 7) As Cell
+    Public Function Cell_Count(ByVal color As Integer) As Integer
+        Dim sum, i, k As Integer
+        sum = 0
+        For i = 0 To 7
+            For k = 0 To 7
+                If Cell(i, k).Cell_type = color Then
+                    sum = sum + 1
+                End If
+            Next
+        Next
+        Cell_Count = sum
+    End Function
+
+    ''' <summary>
+    ''' Default property, so board(x, y) works. x and y must be 0 to 7.
+    ''' </summary>
+    Default Public Property Cell_State(ByVal x As Integer, ByVal y As Integer) As Cell
+        Get
+            Return Cell(x, y)
+        End Get
+        Set(ByVal Value As Cell)
+            Cell(x, y) = Value
+        End Set
+    End Property
+
+    Public Property P_Cell_State(ByVal x As Integer, ByVal y As Integer) As Cell
+        Get
+            Return Pcell(x, y)
+        End Get
+        Set(ByVal Value As Cell)
+            Pcell(x, y) = Value
+        End Set
+    End Property
+
+End Class
+End Namespace
