@@ -15,6 +15,61 @@ Partial Public Class AI_Rando
     Dim kado() As Nbh_Kado
 
     ''' <summary>
+    ''' Like AI_Cindy's. kado holds the live board cells of the four corners and their neighbours,
+    ''' so last_action reads the board as it stands.
+    ''' </summary>
+    Public Sub New(ByVal drawingss As Drawing, ByVal Reverse As Reverse_OK)
+        drawings_C = drawingss
+        Rev_OK = Reverse
+        Cell_1p = New Cell_1p(drawingss)
+        ps = New Integer(7, 7) {}
+        co = New Integer(2) {}
+        kado = New Nbh_Kado(3) {}
+        For n As Integer = 0 To 3
+            Dim nk As New Nbh_Kado
+            nk.kado = drawings_C((n Mod 2) * 7, (n \ 2) * 7)
+            nk.C_X = drawings_C(nk.C_X_X, nk.kado.Position_Y)
+            nk.C_Y = drawings_C(nk.kado.Position_X, nk.C_Y_Y)
+            nk.C_X2 = drawings_C(nk.C_X2_X, nk.kado.Position_Y)
+            nk.C_Y2 = drawings_C(nk.kado.Position_X, nk.C_Y2_Y)
+            nk.XX = drawings_C(nk.C_X_X, nk.C_Y_Y)
+            kado(n) = nk
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the move of color into ox and oy: the square that last_action scores highest. pass
+    ''' is True only where color has no legal square. The real board stays as it was.
+    ''' </summary>
+    Public Sub Think(ByVal color As Integer)
+        Dim max As Integer = 0
+        co(1) = color
+        co(2) = 3 - color
+        last_action()
+        pass = True
+        For xx As Integer = 0 To 7
+            For yy As Integer = 0 To 7
+                If ps(xx, yy) > max Then
+                    max = ps(xx, yy)
+                    ox = xx
+                    oy = yy
+                    pass = False
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' How many of corner n's C_X, C_Y and XX are empty.
+    ''' </summary>
+    Function last_action_zone(ByVal n As Integer) As Integer
+        last_action_zone = 0
+        If kado(n).C_X.Cell_type = 0 Then last_action_zone = last_action_zone + 1
+        If kado(n).C_Y.Cell_type = 0 Then last_action_zone = last_action_zone + 1
+        If kado(n).XX.Cell_type = 0 Then last_action_zone = last_action_zone + 1
+    End Function
+
+    ''' <summary>
     ''' Scores every square into ps, where a larger value is preferred. Each bonus is added only
     ''' where Put_OK holds, so squares where co(1) cannot play keep 0. The final doubling leaves a 0
     ''' unchanged.

@@ -49,5 +49,53 @@ Partial Public Class Cell_1p
             Next
         Next
     End Sub
+
+    ''' <summary>
+    ''' Copies the real board into Pcell, then, where P_Put_OK holds, plays color on (x, y) of Pcell
+    ''' only. The real board stays as it was.
+    ''' </summary>
+    Public Sub reverse(ByVal x As Integer, ByVal y As Integer, ByVal color As Integer)
+        ' The scratch Drawing holds the Pcell cells as its board, so Reverse_OK.Reverse flips them.
+        Dim scratch As New Drawing
+        Dim i, j As Integer
+        For i = 0 To 7
+            For j = 0 To 7
+                Dim pc As New Cell
+                pc.Position_X = i
+                pc.Position_Y = j
+                pc.Cell_type = drawings_cc(i, j).Cell_type
+                drawings_cc.P_Cell_State(i, j) = pc
+                scratch(i, j) = pc
+            Next
+        Next
+        If rev_ok.P_Put_OK(x, y, color) Then
+            Dim scratch_rev As New Reverse_OK(scratch)
+            scratch_rev.Reverse(x, y, color)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The openness of the move: how many empty squares touch the discs that color on (x, y)
+    ''' would flip. The square played is not counted.
+    ''' </summary>
+    Public Function Kaihodo_Sum(ByVal x As Integer, ByVal y As Integer, ByVal color As Integer) As Integer
+        Dim i, j, a, b As Integer
+        reverse(x, y, color)
+        Kaihodo_Sum = 0
+        For i = 0 To 7
+            For j = 0 To 7
+                Dim touch As Boolean = False
+                If drawings_cc.P_Cell_State(i, j).Cell_type = 0 Then
+                    For a = Math.Max(i - 1, 0) To Math.Min(i + 1, 7)
+                        For b = Math.Max(j - 1, 0) To Math.Min(j + 1, 7)
+                            ' A flipped disc was occupied before the move and has changed colour.
+                            If drawings_cc(a, b).Cell_type <> 0 And drawings_cc(a, b).Cell_type <> drawings_cc.P_Cell_State(a, b).Cell_type Then touch = True
+                        Next
+                    Next
+                End If
+                If touch Then Kaihodo_Sum = Kaihodo_Sum + 1
+            Next
+        Next
+    End Function
 End Class
 End Namespace

@@ -23,6 +23,30 @@ Public Class Drawing
     End Function
 
     ''' <summary>
+    ''' Paints the real board the way Form2_Graphic paints Pcell: the grid and a disc filling each
+    ''' occupied 40-pixel cell.
+    ''' </summary>
+    Public Sub Cell_Drawings(ByVal g As Graphics)
+        Dim i, k As Integer
+        Dim myPen As New Pen(Color.Black, 2)
+
+        For i = 0 To 7
+            g.DrawLine(myPen, i * 40, 0, i * 40, 320)
+            g.DrawLine(myPen, 0, i * 40, 320, i * 40)
+        Next
+
+        For i = 0 To 7
+            For k = 0 To 7
+                If Cell(i, k).Cell_type = 1 Then
+                    g.FillEllipse(Brushes.Black, i * 40, k * 40, 40, 40)
+                ElseIf Cell(i, k).Cell_type = 2 Then
+                    g.FillEllipse(Brushes.White, i * 40, k * 40, 40, 40)
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Default property, so board(x, y) works. x and y must be 0 to 7.
     ''' </summary>
     Default Public Property Cell_State(ByVal x As Integer, ByVal y As Integer) As Cell

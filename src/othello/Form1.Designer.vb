@@ -80,6 +80,7 @@ Partial Public Class Form1
         Me.Label1.Font = New System.Drawing.Font("MS UI Gothic", 12, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label1.Location = New System.Drawing.Point(560, 344)
         Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(112, 72)
         Me.Label1.TabIndex = 1
         '
         'MainMenu1

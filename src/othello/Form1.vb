@@ -42,9 +42,6 @@ Partial Public Class Form1
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
         drawings.Cell_Drawings(e.Graphics)
-        ' Invalidating inside the Paint handler queues another paint, so the board keeps redrawing
-        ' and picks up changes to drawings without a separate refresh.
-        PictureBox1.Invalidate()
     End Sub
 
     ''' <summary>
@@ -72,6 +69,108 @@ Partial Public Class Form1
 
     Dim testx, testy As Integer
 
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MenuItem3_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the 64 cells of drawings from Cell_1 with the start position: white on (3, 3) and
+    ''' (4, 4), black on (3, 4) and (4, 3).
+    ''' </summary>
+    Private Sub Cell_Set()
+        For xx As Integer = 0 To 7
+            For yy As Integer = 0 To 7
+                Cell_1(xx, yy) = New Cell
+                Cell_1(xx, yy).Position_X = xx
+                Cell_1(xx, yy).Position_Y = yy
+                drawings(xx, yy) = Cell_1(xx, yy)
+            Next
+        Next
+        Cell_1(3, 3).Cell_type = 2
+        Cell_1(4, 4).Cell_type = 2
+        Cell_1(3, 4).Cell_type = 1
+        Cell_1(4, 3).Cell_type = 1
+        Count_Label.Text = "0手目"
+        PictureBox1.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Plays the player's colour on the square clicked where it may play there, then lets the
+    ''' computer reply. The computer plays on while the player has no square, and the game ends
+    ''' when neither side has one.
+    ''' </summary>
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim mouse As MouseEventArgs = CType(e, MouseEventArgs)
+        px = mouse.X \ 40
+        py = mouse.Y \ 40
+        ' Where the form's font scales it, the box grows past the 320-pixel board.
+        If px > 7 Or py > 7 OrElse Rev_OK.Put_OK(px, py, col(1)) = False Then
+            Return
+        End If
+        Label1.Text = ""
+        Rev_OK.Reverse(px, py, col(1))
+        PictureBox1.Invalidate()
+        counter = counter + 1
+        Count_Label.Text = counter & "手目"
+        Do
+            opp()
+            pass(1) = Not Put_check(col(1))
+            If pass(1) And Not pass(2) Then Label1.Text = "あなたはパス"
+        Loop While pass(1) And Not pass(2)
+        If pass(1) Then
+            Game_End()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The computer's move for col(2), chosen by the character selected in the menu.
+    ''' </summary>
+    Private Sub opp()
+        Dim ox, oy As Integer
+        If Character_Select = 1 Then
+            Atlas = New AI_Atlas(drawings, Rev_OK)
+            Atlas.Think(col(2))
+            pass(2) = Atlas.pass
+            ox = Atlas.ox
+            oy = Atlas.oy
+        ElseIf Character_Select = 2 Then
+            Rando = New AI_Rando(drawings, Rev_OK)
+            Rando.Think(col(2))
+            pass(2) = Rando.pass
+            ox = Rando.ox
+            oy = Rando.oy
+        Else
+            Cindy = New AI_Cindy(drawings, Rev_OK)
+            Cindy.Think(col(2))
+            pass(2) = Cindy.pass
+            ox = Cindy.ox
+            oy = Cindy.oy
+        End If
+        If pass(2) Then
+            Label1.Text = O_Name.Text & "はパス"
+        Else
+            Rev_OK.Reverse(ox, oy, col(2))
+            PictureBox1.Invalidate()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows both disc counts and the winner in Label1 and stops the board taking clicks.
+    ''' </summary>
+    Private Sub Game_End()
+        Dim mine As Integer = drawings.Cell_Count(col(1))
+        Dim theirs As Integer = drawings.Cell_Count(col(2))
+        Label1.Text = "あなた " & mine & vbCrLf & O_Name.Text & " " & theirs & vbCrLf
+        If mine > theirs Then
+            Label1.Text = Label1.Text & "あなたの勝ち"
+        ElseIf mine < theirs Then
+            Label1.Text = Label1.Text & O_Name.Text & "の勝ち"
+        Else
+            Label1.Text = Label1.Text & "引き分け"
+        End If
+        PictureBox1.Enabled = False
+    End Sub
+
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         End
     End Sub
@@ -80,6 +179,7 @@ Partial Public Class Form1
         drawings = New Drawing
         ' Rebuilt after drawings so it is constructed from the new board, not the discarded one.
         Rev_OK = New Reverse_OK(drawings)
+        Cell_Set()
         Label1.Text = ""
         col(1) = 1
         col(2) = 2

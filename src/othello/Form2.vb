@@ -17,13 +17,12 @@ Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' A new Form2_Graphic is built on each paint. Invalidate at the end queues another paint, so
-    ''' the box redraws continuously.
+    ''' A new Form2_Graphic is built on each paint, so each paint shows the board as it stands
+    ''' then.
     ''' </summary>
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
         Dim fg As New Form2_Graphic(drawings, ff)
         fg.Cell_Drawingss(e.Graphics)
-        PictureBox1.Invalidate()
     End Sub
 
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

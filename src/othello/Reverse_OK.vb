@@ -177,5 +177,61 @@ Partial Public Class Reverse_OK
         Return False
     End Function
 
+    ''' <summary>
+    ''' The rule of P_Put_OK on the real board: True when a disc of color placed on the empty
+    ''' square (x, y) would flip opponent discs. The result for each direction stays readable in
+    ''' the fields up, down, left, right, ul, ur, dl and dr after the call.
+    ''' </summary>
+    Public Function Put_OK(ByVal x As Integer, ByVal y As Integer, ByVal color As Integer) As Boolean
+        left = Line_OK(x, y, -1, 0, color)
+        right = Line_OK(x, y, 1, 0, color)
+        up = Line_OK(x, y, 0, -1, color)
+        down = Line_OK(x, y, 0, 1, color)
+        ul = Line_OK(x, y, -1, -1, color)
+        ur = Line_OK(x, y, 1, -1, color)
+        dl = Line_OK(x, y, -1, 1, color)
+        dr = Line_OK(x, y, 1, 1, color)
+        Return left Or right Or up Or down Or ul Or ur Or dl Or dr
+    End Function
+
+    ''' <summary>
+    ''' True when (x, y) is empty and the step (dx, dy) from it crosses a run of opponent discs
+    ''' that ends on a disc of color.
+    ''' </summary>
+    Private Function Line_OK(ByVal x As Integer, ByVal y As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal color As Integer) As Boolean
+        Dim i As Integer = x + dx, j As Integer = y + dy, run As Integer = 0
+        If drawings(x, y).Cell_type <> 0 Then Return False
+        Do While i >= 0 And i <= 7 And j >= 0 And j <= 7
+            If drawings(i, j).Cell_type = 0 Then Return False
+            If drawings(i, j).Cell_type = color Then Return run > 0
+            run = run + 1
+            i = i + dx
+            j = j + dy
+        Loop
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Plays color on (x, y) of the real board: flips the opponent discs that the move encloses in
+    ''' every direction, then places the disc.
+    ''' </summary>
+    Public Sub Reverse(ByVal x As Integer, ByVal y As Integer, ByVal color As Integer)
+        Dim dx, dy, i, j As Integer
+        For dx = -1 To 1
+            For dy = -1 To 1
+                If Line_OK(x, y, dx, dy, color) Then
+                    i = x + dx
+                    j = y + dy
+                    Do While drawings(i, j).Cell_type <> color
+                        drawings(i, j).Cell_type = color
+                        i = i + dx
+                        j = j + dy
+                    Loop
+                End If
+            Next
+        Next
+        drawings(x, y).Cell_type = color
+    End Sub
+
 End Class
 End Namespace
