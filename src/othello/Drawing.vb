@@ -34,6 +34,7 @@ Public Class Drawing
             g.DrawLine(myPen, i * 40, 0, i * 40, 320)
             g.DrawLine(myPen, 0, i * 40, 320, i * 40)
         Next
+        myPen.Dispose()
 
         For i = 0 To 7
             For k = 0 To 7

@@ -32,6 +32,7 @@ Public Class Form2_Graphic
             g.DrawLine(myPen, i * 40, 0, i * 40, 320)
             g.DrawLine(myPen, 0, i * 40, 320, i * 40)
         Next
+        myPen.Dispose()
 
         ' Runs on every paint, before the discs are drawn, using the stored input move.
         cell_1p.reverse(finst.inst_int.input_x, finst.inst_int.input_y, finst.inst_int.input_col)

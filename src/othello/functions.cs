@@ -45,6 +45,7 @@ namespace Othello
         {
             Stream srteamR = TitleContainer.OpenStream("menu.wav");
             SoundEffect effect = SoundEffect.FromStream(srteamR);
+            srteamR.Dispose();
             // XNA audio inside a Silverlight app needs the framework dispatcher pumped before a
             // sound plays, otherwise Play throws.
             FrameworkDispatcher.Update();
@@ -68,8 +69,8 @@ namespace Othello
         //Funkcja odczytujaca plik znajdujacy sie pod sciezka isofilename
         public static save_dane odczyt(string isofilename)
         {
-            // If the file does not exist or storage fails, this empty object is returned and every
-            // flag reads false, not the true values Settings starts with.
+            // If the file does not exist, cannot be read as XML or storage fails, this empty object is
+            // returned and every flag reads false, not the true values Settings starts with.
             save_dane settingss = new save_dane();
             try
             {
@@ -90,6 +91,11 @@ namespace Othello
             {
                 // Storage errors are shown to the user instead of being thrown to the caller.
                 MessageBox.Show(StorEx.Message);
+            }
+            catch (InvalidOperationException XmlEx)
+            {
+                // A truncated or corrupt file is shown the same way.
+                MessageBox.Show(XmlEx.Message);
             }
             return settingss;
         }
