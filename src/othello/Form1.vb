@@ -195,13 +195,11 @@ Partial Public Class Form1
         MenuItem6.Checked = False
         counter = 0
 
-        Dim streams As IO.Stream
         Dim asm As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
 
         ' A wrong resource name makes GetManifestResourceStream return Nothing, and
         ' Image.FromStream then throws.
-        streams = asm.GetManifestResourceStream("othello.kein_bild.jpg")
-        PictureBox2.Image = Image.FromStream(streams)
+        PictureBox2.Image = Image.FromStream(asm.GetManifestResourceStream("othello.kein_bild.jpg"))
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
@@ -238,11 +236,9 @@ Partial Public Class Form1
         MenuItem11.Checked = False
         O_Name.Text = "シンディ"
 
-        Dim streams As IO.Stream
         Dim asm As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
 
-        streams = asm.GetManifestResourceStream("othello.kein_bild.jpg")
-        PictureBox2.Image = Image.FromStream(streams)
+        PictureBox2.Image = Image.FromStream(asm.GetManifestResourceStream("othello.kein_bild.jpg"))
     End Sub
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
@@ -252,11 +248,9 @@ Partial Public Class Form1
         MenuItem11.Checked = False
         O_Name.Text = "アトラス"
 
-        Dim streams As IO.Stream
         Dim asm As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
 
-        streams = asm.GetManifestResourceStream("othello.atlas_1_2.jpg")
-        PictureBox2.Image = Image.FromStream(streams)
+        PictureBox2.Image = Image.FromStream(asm.GetManifestResourceStream("othello.atlas_1_2.jpg"))
     End Sub
 
     Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
@@ -266,24 +260,22 @@ Partial Public Class Form1
         MenuItem11.Checked = True
         O_Name.Text = "ランドー"
 
-        Dim streams As IO.Stream
         Dim asm As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
 
-        streams = asm.GetManifestResourceStream("othello.kein_bild.jpg")
-        PictureBox2.Image = Image.FromStream(streams)
+        PictureBox2.Image = Image.FromStream(asm.GetManifestResourceStream("othello.kein_bild.jpg"))
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim form_2_int As New Form2
-        Dim form_2 As New Form2_inst
+        Dim form_2 As New Form2
+        Dim form_2_inst As New Form2_inst
         ' Val reads a leading number and gives 0 for text without one. CInt then rounds, so "2.6"
         ' becomes 3.
-        form_2.inst_int.input_x = CInt(Val(TextBox1.Text))
-        form_2.inst_int.input_y = CInt(Val(TextBox2.Text))
-        form_2.inst_int.input_col = col(2)
+        form_2_inst.inst_int.input_x = CInt(Val(TextBox1.Text))
+        form_2_inst.inst_int.input_y = CInt(Val(TextBox2.Text))
+        form_2_inst.inst_int.input_col = col(2)
 
-        form_2_int.Owner = Me
-        form_2_int.Show(drawings, form_2)
+        form_2.Owner = Me
+        form_2.Show(drawings, form_2_inst)
 
     End Sub
 End Class
