@@ -19,10 +19,10 @@ Public Class AI_Atlas
     ''' The Cell_1p built here reads the same Drawing passed in, so its move choice sees this AI's
     ''' board.
     ''' </summary>
-    Public Sub New(ByVal drawingss As Drawing, ByVal Reverse As Reverse_OK)
-        drawings_C = drawingss
+    Public Sub New(ByVal drawings As Drawing, ByVal Reverse As Reverse_OK)
+        drawings_C = drawings
         Rev_OK = Reverse
-        Cell_1p = New Cell_1p(drawingss)
+        Cell_1p = New Cell_1p(drawings)
     End Sub
 
     ''' <summary>

@@ -18,10 +18,10 @@ Partial Public Class AI_Rando
     ''' Like AI_Cindy's. kado holds the live board cells of the four corners and their neighbours,
     ''' so last_action reads the board as it stands.
     ''' </summary>
-    Public Sub New(ByVal drawingss As Drawing, ByVal Reverse As Reverse_OK)
-        drawings_C = drawingss
+    Public Sub New(ByVal drawings As Drawing, ByVal Reverse As Reverse_OK)
+        drawings_C = drawings
         Rev_OK = Reverse
-        Cell_1p = New Cell_1p(drawingss)
+        Cell_1p = New Cell_1p(drawings)
         ps = New Integer(7, 7) {}
         co = New Integer(2) {}
         kado = New Nbh_Kado(3) {}

@@ -10,7 +10,7 @@ Public Class Form2
     End Sub
 
     Private drawings As New Drawing
-    Private ff As New Form2_inst
+    Private finst As New Form2_inst
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
@@ -21,8 +21,8 @@ Public Class Form2
     ''' then.
     ''' </summary>
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
-        Dim fg As New Form2_Graphic(drawings, ff)
-        fg.Cell_Drawingss(e.Graphics)
+        Dim fg As New Form2_Graphic(drawings, finst)
+        fg.Cell_Drawings(e.Graphics)
     End Sub
 
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -32,9 +32,9 @@ Public Class Form2
     ''' <summary>
     ''' Swaps in the caller's board and input holder before showing, so painting uses those objects.
     ''' </summary>
-    Public Overloads Sub Show(ByVal drawing As Drawing, ByVal finsts As Form2_inst)
+    Public Overloads Sub Show(ByVal drawing As Drawing, ByVal f_inst As Form2_inst)
         drawings = drawing
-        ff = finsts
+        finst = f_inst
         Me.Show()
     End Sub
 

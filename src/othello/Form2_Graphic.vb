@@ -13,7 +13,7 @@ Public Class Form2_Graphic
         finst = f_inst
     End Sub
 
-    Public Sub Cell_Drawingss(ByVal g As Graphics)
+    Public Sub Cell_Drawings(ByVal g As Graphics)
         ' co is left unchanged unless the input colour is 1 or 2.
         colors = finst.inst_int.input_col
         If colors = 1 Then
@@ -37,7 +37,7 @@ Public Class Form2_Graphic
         ' Runs on every paint, before the discs are drawn, using the stored input move.
         cell_1p.reverse(finst.inst_int.input_x, finst.inst_int.input_y, finst.inst_int.input_col)
 
-        Dim dd As Brush
+        Dim disc_brush As Brush
         For i = 0 To 7
             For k = 0 To 7
                 ' i is the column (x) and k is the row (y). The rectangle is the whole cell, so
@@ -45,14 +45,14 @@ Public Class Form2_Graphic
                 Dim rc As New Rectangle(i * 40, k * 40, 40, 40)
 
                 If drawings.P_Cell_State(i, k).Cell_type = 1 Then
-                    dd = Brushes.Black
+                    disc_brush = Brushes.Black
                 ElseIf drawings.P_Cell_State(i, k).Cell_type = 2 Then
-                    dd = Brushes.White
+                    disc_brush = Brushes.White
                 End If
 
                 ' Empty cells (0) draw nothing.
                 If drawings.P_Cell_State(i, k).Cell_type <> 0 Then
-                    g.FillEllipse(dd, rc)
+                    g.FillEllipse(disc_brush, rc)
                 End If
             Next
         Next
