@@ -3,7 +3,7 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The jobs, through Form1 as the program joins it: its menus, its board click and Button1.
+''' Form1 as a user drives it: its menus, its board click and Button1.
 ''' </summary>
 Public Class FormTests
     Implements IDisposable

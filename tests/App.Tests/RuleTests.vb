@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rules that the jobs rest on: Reverse_OK, Cell_1p and the three characters' choices.
+''' The rules of play: Reverse_OK, Cell_1p and the three characters' choices.
 ''' </summary>
 Public Class RuleTests
     ''' <summary>
